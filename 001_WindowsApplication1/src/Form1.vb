@@ -95,7 +95,7 @@ L0:
             b = c.B
             ' Colours are dimmed to 85%, e.g. 255 becomes 217.
             g.FillRectangle(New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85))), X, cy, cw, ch)
-            r = r Xor 225
+            r = r Xor 255
             gr = gr Xor 255
             b = b Xor 255
             g.FillRectangle(New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85))), X, ch, cw, pic_h - ch)
