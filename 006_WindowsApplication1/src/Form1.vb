@@ -76,7 +76,7 @@ Public Class Form1
         MainbBuffer = Dogwaffle.Dog_GetbBuffer
 
 
-        MainABuffer3 = MainABuffer
+        MainABuffer3 = MainABuffer.Clone
 
         Dim rinfo As HPropInfo
 

@@ -19,7 +19,7 @@ Module Module1
     Declare Sub Fast_BlurChannel Lib "drfilter.dll" (ByRef buf As Byte, ByRef buf2 As Byte, ByRef buf3 As Byte, ByVal w As Integer, ByVal h As Integer, ByVal value As Integer)
 
     Public Sub main()
-
+        Application.Run(New Form1)
 
     End Sub 'main
 End Module
