@@ -225,6 +225,8 @@ Public Class Dogwaffle_Class
     End Sub
 
     Public Sub dog_GotoFrame(ByVal frame As Integer)
+        ' The frame left is kept in the animation's files, as the host keeps it in its animation.
+        If animated Then WritePicture(frames(current), FramePath(current))
         current = frame
         Report("frame " & frame)
     End Sub
