@@ -25,6 +25,8 @@ Public Class AdjustColor
 
         Dim g As Graphics
         g = Graphics.FromImage(Form1.PictureBox1.Image)
+        ' Replaces the pixels rather than blending over them, so translucent ones do not stack either.
+        g.CompositingMode = Drawing2D.CompositingMode.SourceCopy
 
         Dim attributes As ImageAttributes
         attributes = New ImageAttributes()
@@ -56,7 +58,7 @@ Public Class AdjustColor
         New Single() {olds * greenLuminance, olds * greenLuminance + s, olds * greenLuminance, 0, 0}, _
         New Single() {olds * blueLuminance, olds * blueLuminance, olds * blueLuminance + s, 0, 0}, _
         New Single() {0, 0, 0, 1, 0}, _
-        New Single() {addR, addG, addB, 0, 1}})
+        New Single() {0, 0, 0, 0, 1}})
 
 
         Dim value As Single
