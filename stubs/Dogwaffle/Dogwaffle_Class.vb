@@ -69,10 +69,8 @@ Public Class Dogwaffle_Class
 
     Private Function ReadPicture(ByVal file As String) As Byte()(,)
         Dim bytes() As Byte
-        Using loaded As New Bitmap(file), bm As New Bitmap(loaded.Width, loaded.Height, PixelFormat.Format32bppArgb)
-            Using g As Graphics = Graphics.FromImage(bm)
-                g.DrawImage(loaded, 0, 0, loaded.Width, loaded.Height)
-            End Using
+        ' LockBits converts without drawing, which would lose the colour of transparent pixels.
+        Using bm As New Bitmap(file)
             width = bm.Width
             height = bm.Height
             Dim data As BitmapData = bm.LockBits(New Rectangle(0, 0, width, height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
