@@ -60,6 +60,7 @@ Module Module1
 
         GUI_Server.SetSettings(iDropdown, 0, "Dairy goat")
 
+        Form1.Show()
         GUI_Server.OpenPanel()
 
         While True
