@@ -4,7 +4,9 @@ Imports System.Threading
 Public Class Form1
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-
+        ' Mono's NotifyIcon does not join the components container it is given, so the form's
+        ' Dispose misses it; left to its finalizer, it crashes or hangs the exit.
+        NotifyIcon1.Dispose()
     End Sub
 
    
@@ -31,9 +33,9 @@ Public Class Form1
 
         Dim Message_Prt As Integer
 
-        ' The receiver must register this same string; renaming it breaks the link between both
-        ' sides.
-        Message_Prt = RegisterWindowMessage("CyvoNor")
+        ' Form2 registers this same string in its Load, so the test posts reach it; renaming it on
+        ' one side breaks the link between both sides.
+        Message_Prt = RegisterWindowMessage("Dogwaffle_Graphics_Server")
 
         Dim temppic As Integer
         Dim colcode As Integer

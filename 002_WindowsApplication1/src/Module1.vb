@@ -8,6 +8,7 @@ Module Module1
     ''' Late-bound host object set by DoGraphics. GetPoints needs a draw to have set it first.
     ''' </summary>
     Public dogwaffle As Object
+    Public ralrirel As Object
 
 
     ''' <summary>
