@@ -511,6 +511,22 @@ namespace WindowsApplication1
             PlayIt();
         }
 
+        // Shows the format that Record sets up
+        private void Button4_Click(object sender, EventArgs e)
+        {
+            int miBits = 16, miChannels = 1, mlSamplingRate = 0;
+            if (RadioButton1.Checked)
+                mlSamplingRate = 11025;
+            if (RadioButton2.Checked)
+                mlSamplingRate = 22050;
+            if (RadioButton3.Checked)
+                mlSamplingRate = 44100;
+            // Derived as SetAudioData derives them.
+            int mlBytesPerSecond = System.Convert.ToInt32(Math.Round((double)miBits * miChannels * mlSamplingRate / 8));
+            short miBlockAlign = System.Convert.ToInt16(Math.Round((double)miBits * miChannels / 8));
+            Interaction.MsgBox("Sample rate: " + Conversions.ToString(mlSamplingRate) + " Hz" + ControlChars.CrLf + "Bits per sample: " + Conversions.ToString(miBits) + ControlChars.CrLf + "Channels: " + Conversions.ToString(miChannels) + ControlChars.CrLf + "Block alignment: " + Conversions.ToString(miBlockAlign) + ControlChars.CrLf + "Bytes per second: " + Conversions.ToString(mlBytesPerSecond), MsgBoxStyle.Information, "Audio properties");
+        }
+
         private void SaveFileDialog1_FileOk(object sender, CancelEventArgs e)
         {
         }
@@ -533,7 +549,7 @@ namespace WindowsApplication1
             // with each other, so bytespersec and alignment are derived above rather than passed
             // in.
             mscommand = "set " + msAlias + " bitspersample " + Conversions.ToString(miBits) + " channels " + Conversions.ToString(miChannels) + " alignment " + Conversions.ToString(miBlockAlign) + " samplespersec " + Conversions.ToString(mlSamplingRate) + " bytespersec " + Conversions.ToString(mlBytesPerSecond) + " format tag pcm wait";
-            msreturn = null;
+            msreturn = "";
             i = mciSendString(ref mscommand, ref msreturn, 0, 0);
             // Only a zero MCI result counts as success; any other value is an MCI error code and
             // makes this return false.
