@@ -15,7 +15,7 @@ namespace WindowsApplication1.My
     [global::Microsoft.VisualBasic.HideModuleNameAttribute()]
     [global::System.CodeDom.Compiler.GeneratedCodeAttribute("MyTemplate", "10.0.0.0")]
     [global::Microsoft.VisualBasic.CompilerServices.StandardModuleAttribute()]
-    internal static class MyProject {
+    internal static partial class MyProject {
         private static readonly ThreadSafeObjectProvider<MyComputer> m_ComputerObjectProvider = new ThreadSafeObjectProvider<MyComputer>();
         private static readonly ThreadSafeObjectProvider<MyApplication> m_AppObjectProvider = new ThreadSafeObjectProvider<MyApplication>();
         private static readonly ThreadSafeObjectProvider<global::Microsoft.VisualBasic.ApplicationServices.User> m_UserObjectProvider = new ThreadSafeObjectProvider<global::Microsoft.VisualBasic.ApplicationServices.User>();
@@ -65,7 +65,7 @@ namespace WindowsApplication1.My
 
         [global::Microsoft.VisualBasic.MyGroupCollectionAttribute("System.Windows.Forms.Form", "Create__Instance__", "Dispose__Instance__", "My.MyProject.Forms")]
         [global::System.ComponentModel.EditorBrowsableAttribute(global::System.ComponentModel.EditorBrowsableState.Never)]
-        internal sealed class MyForms {
+        internal sealed partial class MyForms {
             public Form1 m_Form1;
             [ThreadStatic]
             private static Hashtable m_FormBeingCreated;
