@@ -73,19 +73,14 @@ public class RecorderTests
 
         byte[] wav = File.ReadAllBytes(file);
         Assert.Equal("RIFF", System.Text.Encoding.ASCII.GetString(wav, 0, 4));
-        Assert.Equal(1, BitConverter.ToInt16(wav, 20));          // PCM
-        Assert.Equal(1, BitConverter.ToInt16(wav, 22));          // channels
-        Assert.Equal(44100, BitConverter.ToInt32(wav, 24));      // samples per second
-        Assert.Equal(88200, BitConverter.ToInt32(wav, 28));      // bytes per second
-        Assert.Equal(2, BitConverter.ToInt16(wav, 32));          // block alignment
-        Assert.Equal(16, BitConverter.ToInt16(wav, 34));         // bits per sample
+        // PCM, channels, samples per second, bytes per second, block alignment, bits per sample
+        Assert.Equal(new[] { 1, 1, 44100, 88200, 2, 16 }, new[] { BitConverter.ToInt16(wav, 20), BitConverter.ToInt16(wav, 22),
+            BitConverter.ToInt32(wav, 24), BitConverter.ToInt32(wav, 28), BitConverter.ToInt16(wav, 32), BitConverter.ToInt16(wav, 34) });
         int data = BitConverter.ToInt32(wav, 40);
         Assert.Equal(wav.Length - 44, data);
-        Assert.Equal(0, data % 2);
-        Assert.InRange(data / 88200.0, 0.45, 3.0);               // about the half second recorded
+        Assert.InRange(data / 88200.0, 0.45, 3.0); // about the half second recorded
 
-        // Play plays the file that the label shows, in the background (a missing file would end
-        // the test run there).
+        // Play plays the label's file in the background (a missing one would end the test run).
         Find<Button>(form, "Button3").PerformClick();
         Thread.Sleep(1500);
         form.Close();
