@@ -41,6 +41,8 @@ namespace Browser {
             // Browsing starts in the process current directory; every later path (thumb key, drag
             // list, open file) is relative to CurDir.
             ToolStripTextBox2.Text = FileSystem.CurDir();
+            // Mono lays a ToolStripTextBox out as wide as its text; this keeps the designed width.
+            ToolStripTextBox2.TextBox.MinimumSize = new Size(360, 0);
 
             // Favourites are loaded before the list so the drop-down is ready even if populating a
             // large folder takes a while.
@@ -109,7 +111,7 @@ namespace Browser {
             System.Drawing.Image LoadImage;
 
             // One reusable canvas of ThumbSize x ThumbSize (80 x 80) for freshly drawn thumbnails;
-            // ImageList.Images.Add takes its own copy, so redrawing it for the next file doesn't
+            // each item's image lists get a copy of it, so redrawing it for the next file doesn't
             // change earlier icons.
             Bitmap ScaledBitmap = new Bitmap(ThumbSize, ThumbSize);
             Bitmap DrawnBitmap = ScaledBitmap;
@@ -131,7 +133,7 @@ namespace Browser {
             // below; "." and ".." are returned as well and become folder entries.
             FileName = FileSystem.Dir("*", FileAttribute.Directory);
             I = 0;
-            while (FileName != "") {
+            while (Operators.CompareString(FileName, "", false) != 0) {
 
                 // Equality with Directory skips folders that also carry other flags such as
                 // ReadOnly or Hidden.
@@ -156,7 +158,7 @@ namespace Browser {
             // The Binary Like match is case sensitive, so "PHOTO.JPG" is not listed; only
             // lower-case extensions show.
             FileName = FileSystem.Dir("*.*", FileAttribute.Normal);
-            while (FileName != "") {
+            while (Operators.CompareString(FileName, "", false) != 0) {
                 if (LikeOperator.LikeString(FileName, "*.jpg", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.bmp", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.tif", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.xif", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.gif", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.png", CompareMethod.Binary) | LikeOperator.LikeString(FileName, "*.tga", CompareMethod.Binary)) {
                     // A cached thumbnail is used as is; a missing one is drawn here and written to
                     // the cache for next time.
@@ -209,6 +211,7 @@ namespace Browser {
                     }
 
 
+                    ScaledBitmap = new Bitmap(ScaledBitmap);
                     ImageList1.Images.Add(ScaledBitmap);
                     ImageList2.Images.Add(ScaledBitmap);
                     ListView1.Items.Add(FileName, I);
@@ -406,6 +409,56 @@ namespace Browser {
         }
 
         /// <summary>
+        /// A selected picture is shown in PictureBox2 with its name, pixel size and file size in
+        /// Label4; a folder, a volume or no selection clears both.
+        /// </summary>
+        private void ListView1_SelectedIndexChanged(object sender, EventArgs e)
+        {
+            if (PictureBox2.Image != null) {
+                PictureBox2.Image.Dispose();
+            }
+            PictureBox2.Image = null;
+            Label4.Text = "...";
+            if (ListView1.SelectedItems.Count == 0 || ((SomeDirInfo)ListView1.SelectedItems[0].Tag).attribute != 2) {
+                return;
+            }
+            string FileName = ListView1.SelectedItems[0].Text;
+            PictureBox2.Image = LoadFromFile(FileName);
+            Label4.Text = FileName + Constants.vbCrLf + PictureBox2.Image.Width + " x " + PictureBox2.Image.Height + " pixels" + Constants.vbCrLf + FileSystem.FileLen(FileName) + " bytes";
+        }
+
+        /// <summary>
+        /// Renames the file or folder on disk to the new label; a failed rename cancels the edit
+        /// and says why.
+        /// </summary>
+        private void ListView1_AfterLabelEdit(object sender, LabelEditEventArgs e)
+        {
+            ListViewItem item = ListView1.Items[e.Item];
+            if (e.Label == null) {
+                return;
+            }
+            // Mono's label editor keeps the Enter that ends the edit as a line break, so the new
+            // name is taken without it and put on the item here rather than by the edit.
+            string NewName = e.Label.Replace(Constants.vbCr, "").Replace(Constants.vbLf, "");
+            e.CancelEdit = true;
+            if (Operators.CompareString(NewName, item.Text, false) == 0) {
+                return;
+            }
+            try {
+                FileSystem.Rename(item.Text, NewName);
+            }
+            catch (Exception ex) {
+                Interaction.MsgBox("Couldn't rename " + item.Text + ": " + ex.Message);
+                return;
+            }
+            DeleteThumb(item.Text);
+            item.Text = NewName;
+            SomeDirInfo filedata = (SomeDirInfo)item.Tag;
+            filedata.filename = NewName;
+            item.Tag = filedata;
+        }
+
+        /// <summary>
         /// Dropped paths go into DropTarget when DragOver found a folder under the cursor,
         /// otherwise into CurDir. Every error is swallowed, and the list is rebuilt afterwards.
         /// </summary>
@@ -567,8 +620,9 @@ namespace Browser {
 
             e.Effect = DragDropEffects.Move;
             // KeyState bit 8 is Ctrl and bit 2 is the right mouse button; either makes the drop a
-            // copy.
-            if (((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2)) {
+            // copy, and so does a source that allows no move (under X, Mono leaves KeyState 0
+            // and passes Ctrl on as a source that allows only a copy).
+            if (((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2 || (e.AllowedEffect & DragDropEffects.Move) == 0)) {
                 e.Effect = DragDropEffects.Copy;
             }
         }
@@ -626,6 +680,13 @@ namespace Browser {
         private void ListView1_MouseDoubleClick(object sender, MouseEventArgs e)
         {
             SomeDirInfo ItemData;
+            // Mono's ListView drops the selection on the second click of a double click on an
+            // item whose place among the groups differs from its index, so the item under the
+            // pointer is selected again.
+            ListViewItem ClickedItem = ListView1.GetItemAt(e.X, e.Y);
+            if (ClickedItem != null) {
+                ClickedItem.Selected = true;
+            }
             object ItemTag = ListView1.SelectedItems[0].Tag;
             // A missing Tag becomes the default struct, whose attribute is 0 and so is treated as
             // a volume.
