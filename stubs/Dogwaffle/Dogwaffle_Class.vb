@@ -205,6 +205,14 @@ Public Class Dogwaffle_Class
         Report("undo restored")
     End Sub
 
+    ' Removes the frame files from this one on, so no stale frame is read back.
+    Private Sub DeleteFrames(ByVal first As Integer)
+        Do While IO.File.Exists(FramePath(first))
+            IO.File.Delete(FramePath(first))
+            first += 1
+        Loop
+    End Sub
+
     Public Sub dog_createanim(ByVal count As Integer)
         Dim picture As Byte()(,) = frames(current)
         frames.Clear()
@@ -212,11 +220,7 @@ Public Class Dogwaffle_Class
             frames.Add(CopyPicture(picture))
             WritePicture(picture, FramePath(frame))
         Next
-        Dim stale As Integer = count
-        Do While IO.File.Exists(FramePath(stale))
-            IO.File.Delete(FramePath(stale))
-            stale += 1
-        Loop
+        DeleteFrames(count)
         animated = True
         current = 0
         Report("animation of " & count & " frames")
@@ -273,11 +277,7 @@ Public Class Dogwaffle_Class
     Public Sub Dog_Load_IM(ByVal file As String)
         file = file.Replace("\"c, Path.DirectorySeparatorChar)
         Dim picture As Byte()(,) = ReadPicture(file)
-        Dim frame As Integer = 0
-        Do While IO.File.Exists(FramePath(frame))
-            IO.File.Delete(FramePath(frame))
-            frame += 1
-        Loop
+        DeleteFrames(0)
         frames.Clear()
         frames.Add(picture)
         animated = False
