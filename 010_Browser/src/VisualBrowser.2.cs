@@ -433,10 +433,11 @@ namespace Browser {
         /// </summary>
         private void ListView1_AfterLabelEdit(object sender, LabelEditEventArgs e)
         {
-            ListViewItem item = ListView1.Items[e.Item];
-            if (e.Label == null) {
+            // Mono passes Item -1 when the edited item was deleted while its edit box was open.
+            if (e.Label == null || e.Item < 0) {
                 return;
             }
+            ListViewItem item = ListView1.Items[e.Item];
             // Mono's label editor keeps the Enter that ends the edit as a line break, so the new
             // name is taken without it and put on the item here rather than by the edit.
             string NewName = e.Label.Replace(Constants.vbCr, "").Replace(Constants.vbLf, "");
@@ -620,9 +621,9 @@ namespace Browser {
 
             e.Effect = DragDropEffects.Move;
             // KeyState bit 8 is Ctrl and bit 2 is the right mouse button; either makes the drop a
-            // copy, and so does a source that allows no move (under X, Mono leaves KeyState 0
-            // and passes Ctrl on as a source that allows only a copy).
-            if (((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2 || (e.AllowedEffect & DragDropEffects.Move) == 0)) {
+            // copy. Under X, Mono leaves KeyState 0: Ctrl on a drag from another program comes as a
+            // source that allows no move, and on one from this window only in ModifierKeys.
+            if (((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2 || (e.AllowedEffect & DragDropEffects.Move) == 0 || (Control.ModifierKeys & Keys.Control) == Keys.Control)) {
                 e.Effect = DragDropEffects.Copy;
             }
         }
