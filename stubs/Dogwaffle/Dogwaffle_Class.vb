@@ -68,6 +68,7 @@ Public Class Dogwaffle_Class
     End Function
 
     Private Function ReadPicture(ByVal file As String) As Byte()(,)
+        If Path.GetExtension(file).ToLower() = ".tga" Then Return ReadTarga(file)
         Dim bytes() As Byte
         ' LockBits converts to ARGB itself; drawing would drop the colour where alpha is 0.
         Using bm As New Bitmap(file)
@@ -91,6 +92,30 @@ Public Class Dogwaffle_Class
             Next
         Next
         Return picture
+    End Function
+
+    ' GDI+ has no Targa reader: the Pfim package decodes a .tga, as the browser reads it, into rows
+    ' from the top of blue, green, red and (32-bit) alpha, or of grey (8-bit).
+    Private Function ReadTarga(ByVal file As String) As Byte()(,)
+        Using image As Pfim.IImage = Pfim.Pfim.FromFile(file)
+            If image.Format <> Pfim.ImageFormat.Rgb8 AndAlso image.Format <> Pfim.ImageFormat.Rgb24 AndAlso image.Format <> Pfim.ImageFormat.Rgba32 Then
+                Throw New NotSupportedException("Unsupported targa format " & image.Format.ToString())
+            End If
+            width = image.Width
+            height = image.Height
+            Dim size As Integer = image.BitsPerPixel \ 8
+            Dim picture As Byte()(,) = NewPicture(255)
+            For y As Integer = 0 To height - 1
+                For x As Integer = 0 To width - 1
+                    Dim i As Integer = y * image.Stride + x * size
+                    For c As Integer = 0 To 2
+                        picture(c)(x, y) = image.Data(i + If(size = 1, 0, 2 - c))
+                    Next
+                    If size = 4 Then picture(3)(x, y) = image.Data(i + 3)
+                Next
+            Next
+            Return picture
+        End Using
     End Function
 
     Private Sub WritePicture(ByVal picture As Byte()(,), ByVal file As String)
