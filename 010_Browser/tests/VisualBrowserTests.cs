@@ -62,8 +62,17 @@ namespace Browser.Tests
             Call("ListView1_DragDrop", form.ListView1, e);
         }
 
+        // Mono under X keeps the keys it has seen go down in its keyboard's state table; this
+        // holds Ctrl there as a key press on the window would.
+        static void HoldCtrl(bool down)
+        {
+            object keyboard = typeof(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.Static | BindingFlags.NonPublic).GetValue(null);
+            byte[] keys = (byte[])keyboard.GetType().GetField("key_state_table", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(keyboard);
+            keys[(int)Keys.ControlKey] = (byte)(down ? 0x80 : 0);
+        }
+
         // Acts on the next dialog or message box once it is up (ShowDialog blocks the test until it closes).
-        static void WhenShown(Action<Form> act)
+        static EventHandler WhenShown(Action<Form> act)
         {
             EventHandler idle = null;
             idle = (s, e) => {
@@ -73,6 +82,7 @@ namespace Browser.Tests
                 act(shown);
             };
             Application.Idle += idle;
+            return idle;
         }
 
         [Fact]
@@ -163,6 +173,25 @@ namespace Browser.Tests
         }
 
         [Fact]
+        public void DoubleClickedTargaGoesToTheHostTopRowFirst()
+        {
+            // 2 x 2, 32-bit, stored bottom row first: a half-transparent blue row below, red on top.
+            File.WriteAllBytes("e.tga", new byte[] { 0, 0, 2, 0, 0, 0, 0, 0, 0, 0, 0, 0, 2, 0, 2, 0, 32, 8,
+                255, 0, 0, 128, 255, 0, 0, 128, 0, 0, 255, 255, 0, 0, 255, 255 });
+            form.ToolStripMenuItem1.PerformClick();
+            Item("e.tga").Selected = true;
+            // A picture the host can't load gets a message box; closing it lets the test fail.
+            EventHandler told = WhenShown(box => box.Close());
+            DoubleClick();
+            Application.Idle -= told;
+            Assert.True(form.IsDisposed);
+            using (var picture = new Bitmap(Path.Combine(dir + "-dw", "picture.png"))) {
+                Assert.Equal(Color.FromArgb(255, 255, 0, 0), picture.GetPixel(1, 0));
+                Assert.Equal(Color.FromArgb(128, 0, 0, 255), picture.GetPixel(1, 1));
+            }
+        }
+
+        [Fact]
         public void DropCopiesIntoSubfolderOrMovesHere()
         {
             Directory.CreateDirectory(dir + "-from");
@@ -173,14 +202,26 @@ namespace Browser.Tests
             // A source that allows only a copy (what X passes on for Ctrl) gets a copy.
             Drop(x, new Point(sub.X + sub.Width / 2, sub.Y + sub.Height / 2), DragDropEffects.Copy);
             Assert.True(File.Exists("sub/x.png") && File.Exists(x));
+            // A drag from this list allows both; Ctrl is seen only as held down.
+            HoldCtrl(true);
+            try {
+                Drop(y, new Point(sub.X + sub.Width / 2, sub.Y + sub.Height / 2), DragDropEffects.Copy | DragDropEffects.Move);
+            }
+            finally {
+                HoldCtrl(false);
+            }
+            Assert.True(File.Exists("sub/y.png") && File.Exists(y));
             Drop(y, new Point(form.ListView1.Width - 30, form.ListView1.Height - 30), DragDropEffects.Copy | DragDropEffects.Move);
             Assert.True(File.Exists("y.png") && !File.Exists(y));
             Assert.Contains("y.png", Names());
         }
 
         [Fact]
-        public void LabelEditRenamesAndAFailingRenameCancels()
+        public void LabelEditRenamesAndAFailingRenameCancelsAndADeletedItemIsLeftAlone()
         {
+            // Mono ends the edit of an item deleted while its edit box was open with Item -1.
+            Call("ListView1_AfterLabelEdit", form.ListView1, new LabelEditEventArgs(-1, "gone.bmp"));
+            Assert.Equal(new[] { "a.bmp", "b.png", "c.tga", "d.xif", "sub" }, Names());
             // Mono's label editor leaves the Enter that ends the edit on the label.
             Call("ListView1_AfterLabelEdit", form.ListView1, new LabelEditEventArgs(Item("a.bmp").Index, "z.bmp\n"));
             Assert.True(File.Exists("z.bmp") && !File.Exists("a.bmp"));
