@@ -423,7 +423,12 @@ namespace Browser {
                 return;
             }
             string FileName = ListView1.SelectedItems[0].Text;
-            PictureBox2.Image = LoadFromFile(FileName);
+            try {
+                PictureBox2.Image = LoadFromFile(FileName);
+            }
+            catch (Exception ex) {
+                PictureBox2.Image = new Bitmap(CantLoadImage.Image);
+            }
             Label4.Text = FileName + Constants.vbCrLf + PictureBox2.Image.Width + " x " + PictureBox2.Image.Height + " pixels" + Constants.vbCrLf + FileSystem.FileLen(FileName) + " bytes";
         }
 

@@ -163,6 +163,16 @@ namespace Browser.Tests
         }
 
         [Fact]
+        public void SelectingATargaThatCantBeReadShowsTheCantLoadPicture()
+        {
+            File.WriteAllText("bad.tga", "not a picture");
+            form.ToolStripMenuItem1.PerformClick();
+            Item("bad.tga").Selected = true;
+            Assert.Equal(form.CantLoadImage.Image.Size, form.PictureBox2.Image.Size);
+            Assert.Equal("bad.tga\r\n" + form.PictureBox2.Image.Width + " x " + form.PictureBox2.Image.Height + " pixels\r\n13 bytes", form.Label4.Text);
+        }
+
+        [Fact]
         public void DoubleClickedPictureGoesToTheHost()
         {
             Item("b.png").Selected = true;
