@@ -184,6 +184,11 @@ wallpapernotloaded:
 
             Dim totalframes As Integer
             Dim frame As Object
+            ' The loop reads each frame into the buffers read at load; they are put back after it,
+            ' since a single-image render draws from them.
+            Dim loadr(,) As Byte = MainRBuffer
+            Dim loadg(,) As Byte = MainGBuffer
+            Dim loadb(,) As Byte = MainBBuffer
 
             ' This is the index of the last frame. The message doesn't stop the render: with one
             ' frame, frame 0 still renders, and with zero frames the loop is skipped.
@@ -303,6 +308,9 @@ wallpapernotloaded:
             Next frame
 
             Dogwaffle.dog_Gotoframe(0)
+            MainRBuffer = loadr
+            MainGBuffer = loadg
+            MainBBuffer = loadb
 
             ProgressBar1.Value = 0
         End If

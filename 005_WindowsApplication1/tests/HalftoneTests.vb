@@ -100,6 +100,11 @@ Public Class HalftoneTests
         host.dog_GotoFrame(2)
         Assert.Equal(New Integer() {0, 0, 255}, Pixel(host, 7, 6))
         Assert.Equal(New Integer() {255, 255, 255}, Pixel(host, 9, 9))
+
+        ' A single-image render after it draws the picture read at load (frame 0, red), not the last frame.
+        form.CheckBox2.Checked = False
+        host = Render(form, "Color")
+        Assert.Equal(New Integer() {255, 0, 0}, Pixel(host, 7, 6))
     End Sub
 
     <Fact>
