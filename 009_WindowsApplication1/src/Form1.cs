@@ -113,7 +113,7 @@ namespace WindowsApplication1
             // 
             SaveFileDialog1.DefaultExt = "Wav";
             SaveFileDialog1.FileName = "My Sound";
-            SaveFileDialog1.Filter = "Wave audio files (*.wav)|*.wav|All files (*.*)|*.*" + ControlChars.Quote;
+            SaveFileDialog1.Filter = "Wave audio files (*.wav)|*.wav|All files (*.*)|*.*";
             // 
             // Button3
             // 
@@ -460,13 +460,12 @@ namespace WindowsApplication1
             string mscommand = "stop capture";
             string msreturn = Conversions.ToString(0);
             int i = mciSendString(ref mscommand, ref msreturn, 0, 0);
-            // The dialog result is not checked; the FileName property is read instead, and an
-            // empty name skips the save.
-            SaveFileDialog1.ShowDialog();
-            msFilename = SaveFileDialog1.FileName;
+            // A cancelled dialog gives an empty name, which skips the save.
+            msFilename = SaveFileDialog1.ShowDialog() == DialogResult.OK ? SaveFileDialog1.FileName : "";
             if ((msFilename ?? "") != "")
             {
                 Label1.Text = msFilename;
+                Button3.Enabled = true;
                 // The path is quoted so MCI reads a file name containing spaces as one argument.
                 msFilename = "\"" + msFilename + "\"";
                 msTitle = "save capture " + msFilename;
@@ -488,9 +487,9 @@ namespace WindowsApplication1
         {
             Button2.Enabled = true;
             Button1.Enabled = false;
-            // Play is enabled as soon as recording starts, but it plays the path shown in Label1,
-            // which is only set after a save, so it may play an earlier file or nothing.
-            Button3.Enabled = true;
+            // Play plays the path shown in Label1, which is only set after a save, so it stays off
+            // until a file has been saved; while recording it plays the earlier file.
+            Button3.Enabled = Label1.Text != "";
             StartRecording();
         }
 

@@ -81,9 +81,28 @@ public class RecorderTests
         Assert.InRange(data / 88200.0, 0.45, 3.0); // about the half second recorded
 
         // Play plays the label's file in the background (a missing one would end the test run).
+        Assert.True(Find<Button>(form, "Button3").Enabled);
         Find<Button>(form, "Button3").PerformClick();
         Thread.Sleep(1500);
         form.Close();
+    }
+
+    [Fact]
+    public void CancellingTheSaveDialogSavesNothingAndPlayStaysOff()
+    {
+        using (var form = new Form1())
+        {
+            form.Show();
+            Application.DoEvents();
+            Find<Button>(form, "Button1").PerformClick();
+            // Nothing has been saved yet, so there is nothing to play.
+            Assert.False(Find<Button>(form, "Button3").Enabled);
+            Thread.Sleep(200);
+            ClickThenInModal(form, "Button2", dialog => All(dialog).OfType<Button>().First(b => b.Text.Replace("&", "") == "Cancel").PerformClick());
+            Assert.Equal("", Find<Label>(form, "Label1").Text);
+            Assert.False(Find<Button>(form, "Button3").Enabled);
+            Assert.True(Find<Button>(form, "Button1").Enabled);
+        }
     }
 
     [Fact]
