@@ -207,11 +207,15 @@ namespace Browser {
                             LoadImage = null;
                         }
                         catch (Exception ex) {
+                            LoadImage.Dispose();
                         }
                     }
 
 
+                    // A loaded thumb is let go once copied, so its cache file is closed again.
+                    Bitmap ThumbBitmap = ScaledBitmap;
                     ScaledBitmap = new Bitmap(ScaledBitmap);
+                    if (ThumbBitmap != DrawnBitmap) ThumbBitmap.Dispose();
                     ImageList1.Images.Add(ScaledBitmap);
                     ImageList2.Images.Add(ScaledBitmap);
                     ListView1.Items.Add(FileName, I);
@@ -257,6 +261,8 @@ namespace Browser {
                 }
                 FileName = FileSystem.Dir();
             }
+            MyGraphics.Dispose();
+            DrawnBitmap.Dispose();
             Cursor = Cursors.Default;
         }
 
@@ -333,12 +339,14 @@ namespace Browser {
             iBitmap = new Bitmap(MyImage.Width, MyImage.Height, System.Drawing.Imaging.PixelFormat.Format16bppRgb565);
             iGraph = Graphics.FromImage(iBitmap);
             iGraph.DrawImage(MyImage, 0, 0);
+            iGraph.Dispose();
             filename = FileName + mykey + filename;
             try {
                 iBitmap.Save(filename, System.Drawing.Imaging.ImageFormat.Bmp);
             }
             catch (Exception ex) {
             }
+            iBitmap.Dispose();
         }
         /// <summary>
         /// The key is built from CurDir, so this removes the right cache file only while the

@@ -224,7 +224,8 @@ namespace Browser {
             lHeight = Label1.Height;
 
             // fill the background with gradient
-            e.Graphics.FillRectangle(new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray), 0, 0, lWidth, lHeight);
+            using (System.Drawing.Drawing2D.LinearGradientBrush GradientBrush = new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray))
+                e.Graphics.FillRectangle(GradientBrush, 0, 0, lWidth, lHeight);
             // write the text
             e.Graphics.DrawString(Label1.Text, Label1.Font, Brushes.Black, 0f, 0f);
         }
@@ -237,7 +238,8 @@ namespace Browser {
             lHeight = Label2.Height;
 
             // fill the background with gradient
-            e.Graphics.FillRectangle(new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray), 0, 0, lWidth, lHeight);
+            using (System.Drawing.Drawing2D.LinearGradientBrush GradientBrush = new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray))
+                e.Graphics.FillRectangle(GradientBrush, 0, 0, lWidth, lHeight);
             // write the text
             e.Graphics.DrawString(Label2.Text, Label2.Font, Brushes.Black, 0f, 0f);
         }
@@ -250,7 +252,8 @@ namespace Browser {
             lHeight = Label3.Height;
 
             // fill the background with gradient
-            e.Graphics.FillRectangle(new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray), 0, 0, lWidth, lHeight);
+            using (System.Drawing.Drawing2D.LinearGradientBrush GradientBrush = new System.Drawing.Drawing2D.LinearGradientBrush(new Point(), new Point(lWidth, 0), Color.White, Color.LightGray))
+                e.Graphics.FillRectangle(GradientBrush, 0, 0, lWidth, lHeight);
             // write the text
             e.Graphics.DrawString(Label3.Text, Label3.Font, Brushes.Black, 0f, 0f);
         }

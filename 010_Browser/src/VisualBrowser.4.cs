@@ -18,9 +18,7 @@ namespace Browser {
             string filename;
             int i;
 
-            // With exactly three items the one old entry is not removed before the list is
-            // reloaded.
-            if (ToolStripDropDownButton2.DropDownItems.Count > 3) {
+            if (ToolStripDropDownButton2.DropDownItems.Count > 2) {
                 for (i = ToolStripDropDownButton2.DropDownItems.Count - 1; i >= 2; i += -1) {
                     ToolStripDropDownButton2.DropDownItems.Remove(ToolStripDropDownButton2.DropDownItems[i]);
                 }

@@ -137,6 +137,8 @@ namespace Browser.Tests
             form.Show();
             ToolStripItem favourite = form.ToolStripDropDownButton2.DropDownItems[2];
             Assert.Equal(dir, favourite.Text);
+            Call("populateFavorites");
+            Assert.Equal(3, form.ToolStripDropDownButton2.DropDownItems.Count);
             Call("toolStripDropDownButton2_DropDownItems_DropDownItemClicked", null, new ToolStripItemClickedEventArgs(favourite));
             Assert.Equal(dir, Directory.GetCurrentDirectory());
         }
