@@ -89,6 +89,8 @@ Public Class AdjustColor
            New Rectangle(0, 0, width, height), _
            0, 0, width, height, _
            GraphicsUnit.Pixel, attributes)
+        g.Dispose()
+        attributes.Dispose()
 
         Form1.PictureBox1.Refresh()
 
