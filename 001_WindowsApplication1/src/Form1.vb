@@ -94,14 +94,19 @@ L0:
             gr = c.G
             b = c.B
             ' Colours are dimmed to 85%, e.g. 255 becomes 217.
-            g.FillRectangle(New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85))), X, cy, cw, ch)
+            Using barBrush As New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85)))
+                g.FillRectangle(barBrush, X, cy, cw, ch)
+            End Using
             r = r Xor 255
             gr = gr Xor 255
             b = b Xor 255
-            g.FillRectangle(New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85))), X, ch, cw, pic_h - ch)
+            Using barBrush As New SolidBrush(Color.FromArgb(CInt(r * 0.85), CInt(gr * 0.85), CInt(b * 0.85)))
+                g.FillRectangle(barBrush, X, ch, cw, pic_h - ch)
+            End Using
         Next
 
-        Dim sz As SizeF = g.MeasureString(count.ToString(), New Font("Arial", fontsize))
+        Dim numberFont As New Font("Arial", fontsize)
+        Dim sz As SizeF = g.MeasureString(count.ToString(), numberFont)
 
         X = CInt((pic_w / 2) - (sz.Width / 2))
         cy = CInt((pic_h / 2) - (sz.Height / 2))
@@ -112,11 +117,15 @@ L0:
         ' Drawing at every offset from -2 to 2 gives the light number a black outline.
         For ay As Integer = -2 To 2
             For ax As Integer = -2 To 2
-                g.DrawString(count.ToString(), New Font("Arial", fontsize), Brushes.Black, X + ax, cy + ay)
+                g.DrawString(count.ToString(), numberFont, Brushes.Black, X + ax, cy + ay)
             Next
         Next
-        g.DrawString(count.ToString(), New Font("Arial", fontsize), Brushes.LightGray, X, cy)
+        g.DrawString(count.ToString(), numberFont, Brushes.LightGray, X, cy)
+        numberFont.Dispose()
+        g.Dispose()
 
+        ' The frame it replaces is let go.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = bm
 
     End Sub
@@ -128,7 +137,9 @@ L0:
     Private Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
         Dim w = Panel1.Width
         Dim h = Panel1.Height
-        e.Graphics.FillRectangle(New LinearGradientBrush(New Point(0, 0), New Point(w, h), Color.MediumSlateBlue, Color.Blue), 0, 0, w, h)
+        Using panelBrush As New LinearGradientBrush(New Point(0, 0), New Point(w, h), Color.MediumSlateBlue, Color.Blue)
+            e.Graphics.FillRectangle(panelBrush, 0, 0, w, h)
+        End Using
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
