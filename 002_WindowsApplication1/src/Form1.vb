@@ -121,6 +121,7 @@ Public Class Form1
             ' in all.
             e.Graphics.RotateTransform(2)
             e.Graphics.DrawRectangle(pen1, 10, 10, 100, 100)
+            pen1.Dispose()
         Next i
 
 

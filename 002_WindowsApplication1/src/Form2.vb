@@ -169,6 +169,9 @@ Public Class Form2
 
 
         bm.UnlockBits(bmd)
+        g.Dispose()
+        mypen.Dispose()
+        bm.Dispose()
 
         Dim pointer As Integer
         For y As Integer = 0 To myheight - 1
