@@ -197,7 +197,9 @@ done:
             ' The track darkens towards the top, from 0 at y = 0 to full BackColor at the bottom.
             ' For the Gray back colour (128), y = 10 of 20 gives 128 × sin 45° ≈ 90.
             f = System.Math.Abs(System.Math.Sin(y / total_h * 90 * (Math.PI / 180)))
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f)), 0, y, total_w, y)
+            Using linePen As New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f))
+                e.Graphics.DrawLine(linePen, 0, y, total_w, y)
+            End Using
 
 
         Next y
@@ -216,7 +218,9 @@ done:
 
             ' The knob uses cos, so it shades the opposite way to the track: white at the top.
             f = System.Math.Abs(System.Math.Cos(y / total_h * 90 * (Math.PI / 180)))
-            e.Graphics.DrawLine(New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f)), r1, y, r2, y)
+            Using linePen As New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f))
+                e.Graphics.DrawLine(linePen, r1, y, r2, y)
+            End Using
 
 
         Next y
