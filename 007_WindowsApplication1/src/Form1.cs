@@ -317,10 +317,13 @@ namespace WindowsApplication1
 
             if (preview == true)
             {
+                // The preview it replaces is let go.
+                if (PictureBox1.Image != null) PictureBox1.Image.Dispose();
                 PictureBox1.Image = preview_map;
             }
             else
             {
+                preview_map.Dispose();
                 // The three channel buffers are passed by reference with copy-back, so the host
                 // may replace them. dog_Refresh is called only after all three are set.
                 object[] redArgs = new object[] { rb };
