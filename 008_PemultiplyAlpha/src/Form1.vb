@@ -53,7 +53,11 @@ NoImage:
         ' This must be set before DrawString for the text to be anti-aliased.
         gr_dest.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         'This paints the splash as a string
-        gr_dest.DrawString(mystring, New Font("Times New Roman", 14), Brushes.Azure, 4, 10)
+        Using splashFont As New Font("Times New Roman", 14)
+            gr_dest.DrawString(mystring, splashFont, Brushes.Azure, 4, 10)
+        End Using
+        gr_dest.Dispose()
+        myLinearGradientBrush.Dispose()
         'This shows the logo image as the PictureBox2 image property
         PictureBox2.Image = bm_dest
 
