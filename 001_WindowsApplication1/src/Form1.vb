@@ -46,18 +46,15 @@ L0:
         Dim i As Integer
         Dim c As Color
         Dim g As Graphics
-        Dim clrz(7) As Color
         Dim clr(7) As Color
-        clrz(0) = Color.FromArgb(255, 255, 255)
-        clrz(1) = Color.FromArgb(255, 255, 0)
-        clrz(2) = Color.FromArgb(0, 255, 255)
-        clrz(3) = Color.FromArgb(0, 255, 0)
-        clrz(4) = Color.FromArgb(255, 0, 255)
-        clrz(5) = Color.FromArgb(255, 0, 0)
-        clrz(6) = Color.FromArgb(0, 0, 255)
-        clrz(7) = Color.FromArgb(0, 0, 0)
-
-        clr = clrz
+        clr(0) = Color.FromArgb(255, 255, 255)
+        clr(1) = Color.FromArgb(255, 255, 0)
+        clr(2) = Color.FromArgb(0, 255, 255)
+        clr(3) = Color.FromArgb(0, 255, 0)
+        clr(4) = Color.FromArgb(255, 0, 255)
+        clr(5) = Color.FromArgb(255, 0, 0)
+        clr(6) = Color.FromArgb(0, 0, 255)
+        clr(7) = Color.FromArgb(0, 0, 0)
 
         Dim r As Integer
         Dim gr As Integer
