@@ -37,34 +37,32 @@ Public Class Form1
         ' one side breaks the link between both sides.
         Message_Prt = RegisterWindowMessage("Dogwaffle_Graphics_Server")
 
-        Dim temppic As Integer
         Dim colcode As Integer
         Dim i As Integer
 
         'libary  (used for rendering)
-        PostMessage(Form2.Handle, Message_Prt, 65536, 1)
+        PostMessage(Form2.Handle, Message_Prt, Msg_AAMode, 1)
         'Image to read
-        PostMessage(Form2.Handle, Message_Prt, 256, 0)
+        PostMessage(Form2.Handle, Message_Prt, Msg_Left, 0)
         '2 = no resize 1= yes resize
-        PostMessage(Form2.Handle, Message_Prt, 257, 0)
+        PostMessage(Form2.Handle, Message_Prt, Msg_Top, 0)
         'size to resize to (only use if '2 = yes resize)
-        PostMessage(Form2.Handle, Message_Prt, 258, 200)
+        PostMessage(Form2.Handle, Message_Prt, Msg_Width, 200)
         'size to resize to only if 2 = yes resize
-        PostMessage(Form2.Handle, Message_Prt, 259, 75)
+        PostMessage(Form2.Handle, Message_Prt, Msg_Height, 75)
         'font size to use
         'stringList1 allows Unicode strings because the can be pointed
-        PostMessage(Form2.Handle, Message_Prt, 4096, 255)
+        PostMessage(Form2.Handle, Message_Prt, Msg_R, 255)
         'stringList2 allows Unicode strings because the can be pointed
-        PostMessage(Form2.Handle, Message_Prt, 4097, 128)
+        PostMessage(Form2.Handle, Message_Prt, Msg_G, 128)
 
-        PostMessage(Form2.Handle, Message_Prt, 4098, 0)
+        PostMessage(Form2.Handle, Message_Prt, Msg_B, 0)
 
 
         ' colcode is never set, so this posts wParam 1 with lParam 0.
-        temppic = 1
         'tells server to render image
-        PostMessage(Form2.Handle, Message_Prt, temppic, colcode)
-        PostMessage(Form2.Handle, Message_Prt, 1048577, 0)
+        PostMessage(Form2.Handle, Message_Prt, Msg_DrawElipse, colcode)
+        PostMessage(Form2.Handle, Message_Prt, Msg_StatusShow, 0)
 
         'render image
 
@@ -72,14 +70,14 @@ Public Class Form1
 
             ' Form2 runs on this thread, so DoEvents lets it drain the queue; 101 posts at 20 ms
             ' take at least 2 s.
-            PostMessage(Form2.Handle, Message_Prt, 1048580, i)
+            PostMessage(Form2.Handle, Message_Prt, MSg_Status, i)
 
             My.Application.DoEvents()
             Thread.Sleep(20)
 
         Next i
 
-        PostMessage(Form2.Handle, Message_Prt, 1048578, 0)
+        PostMessage(Form2.Handle, Message_Prt, MSg_StatusHide, 0)
         Exit Sub
 
     End Sub

@@ -132,17 +132,17 @@ Public Class Form2
 
         End If
 
-        Dim mypen As Brush = New SolidBrush(Color.FromArgb(tr, tg, tb))
+        Dim mybrush As Brush = New SolidBrush(Color.FromArgb(tr, tg, tb))
 
         ' Only 1 and 8 draw. Any other code sends an all-black array.
         Select Case MyInfo.GraphicPrimative
-            Case 1
+            Case Msg_DrawElipse
 
                 ' The shape is drawn at the origin, and left and top go to the host separately.
-                g.FillEllipse(mypen, 0, 0, width, height)
-            Case 8
+                g.FillEllipse(mybrush, 0, 0, width, height)
+            Case Msg_DrawCurve
                 Dim point() As PointF = Me.GetPoints
-                g.FillClosedCurve(mypen, point)
+                g.FillClosedCurve(mybrush, point)
             Case Else
 
 
@@ -170,7 +170,7 @@ Public Class Form2
 
         bm.UnlockBits(bmd)
         g.Dispose()
-        mypen.Dispose()
+        mybrush.Dispose()
         bm.Dispose()
 
         Dim pointer As Integer
