@@ -183,7 +183,7 @@ wallpapernotloaded:
         Else
 
             Dim totalframes As Integer
-            Dim frame As Object
+            Dim frame As Integer
             ' The loop reads each frame into the buffers read at load; they are put back after it,
             ' since a single-image render draws from them.
             Dim loadr(,) As Byte = MainRBuffer
@@ -331,7 +331,7 @@ wallpapernotloaded:
         If a < 0 Then a = 0
 
         Dim coverage As Single
-        Dim searchr As Single
+        Dim obv As Single
         Dim v2 As Single
         Dim searchx1, searchy1, searchx2, searchy2 As Single
         Dim dist As Single
@@ -378,10 +378,10 @@ wallpapernotloaded:
                     End If
 
                     If a < 1 Then
-                        If channel = 1 Then searchr = mainrbuffer2(px, py)
-                        If channel = 2 Then searchr = maingbuffer2(px, py)
-                        If channel = 3 Then searchr = mainbbuffer2(px, py)
-                        v2 = v2 * a + searchr * (1 - a)
+                        If channel = 1 Then obv = mainrbuffer2(px, py)
+                        If channel = 2 Then obv = maingbuffer2(px, py)
+                        If channel = 3 Then obv = mainbbuffer2(px, py)
+                        v2 = v2 * a + obv * (1 - a)
                     End If
 
                     ' Every blend is a weighted mean of values in 0..255, so the Byte conversion
@@ -406,7 +406,7 @@ wallpapernotloaded:
         If a < 0 Then a = 0
 
         Dim coverage As Single
-        Dim searchb, searchg, searchr, searchd, searchc, searche As Single
+        Dim nr, ng, nb, obr, obg, obb As Single
         Dim dist As Single
         Dim px, py As Single
         Dim xx, yy As Single
@@ -429,35 +429,35 @@ wallpapernotloaded:
 
                     'get value of the pixel we're trying to feather
                     If dist <= radius / 2 Then
-                        searchc = r
-                        searchg = g
-                        searchb = b
+                        nr = r
+                        ng = g
+                        nb = b
                     Else
-                        searchc = mainrbuffer2(px, py)
-                        searchg = maingbuffer2(px, py)
-                        searchb = mainbbuffer2(px, py)
+                        nr = mainrbuffer2(px, py)
+                        ng = maingbuffer2(px, py)
+                        nb = mainbbuffer2(px, py)
                     End If
 
                     'see if pixel in feather range
                     If dist > radius / 2 And dist < radius / 2 + feather Then
                         coverage = (feather - (dist - (radius / 2))) / feather
-                        searchc = (r * coverage) + searchc * (1 - coverage)
-                        searchg = (g * coverage) + searchg * (1 - coverage)
-                        searchb = (b * coverage) + searchb * (1 - coverage)
+                        nr = (r * coverage) + nr * (1 - coverage)
+                        ng = (g * coverage) + ng * (1 - coverage)
+                        nb = (b * coverage) + nb * (1 - coverage)
                     End If
 
 
                     If a < 1 Then
-                        searchr = mainrbuffer2(px, py)
-                        searchd = maingbuffer2(px, py)
-                        searche = mainbbuffer2(px, py)
-                        searchc = searchc * a + searchr * (1 - a)
-                        searchg = searchg * a + searchd * (1 - a)
-                        searchb = searchb * a + searche * (1 - a)
+                        obr = mainrbuffer2(px, py)
+                        obg = maingbuffer2(px, py)
+                        obb = mainbbuffer2(px, py)
+                        nr = nr * a + obr * (1 - a)
+                        ng = ng * a + obg * (1 - a)
+                        nb = nb * a + obb * (1 - a)
                     End If
-                    mainrbuffer2(px, py) = searchc
-                    maingbuffer2(px, py) = searchg
-                    mainbbuffer2(px, py) = searchb
+                    mainrbuffer2(px, py) = nr
+                    maingbuffer2(px, py) = ng
+                    mainbbuffer2(px, py) = nb
 
                 End If
             Next
