@@ -19,40 +19,40 @@ Module Module2
         ' The undo snapshot is taken before the first render so that cancel can restore it.
         Dogwaffle.Dog_SaveUndo()
 
-        Dim off, off2, size, size2, opt2, opt3, gr1, gr2, act As Integer
+        Dim brickColorBox, brickSizeScroller, mortarColorBox, mortarSizeScroller, brickColor, brickSize, mortarColor, mortarSize, act As Integer
 
         GUI_Server.SetCaption("Brick texture")
         GUI_Server.AddControl("TextLabel", "Brick color", 0, 0, 0, True)
-        gr1 = GUI_Server.AddControl("Colorbox", "", 2245872, 0, 0, True)
+        brickColorBox = GUI_Server.AddControl("Colorbox", "", 2245872, 0, 0, True)
 
-        size = GUI_Server.AddControl("Scroller", "Brick size", 100, 2, 200, True)
+        brickSizeScroller = GUI_Server.AddControl("Scroller", "Brick size", 100, 2, 200, True)
         GUI_Server.AddControl("Line", "", 0, 0, 0, False)
         GUI_Server.AddControl("TextLabel", "Morter Color", 0, 0, 0, False)
-        gr2 = GUI_Server.AddControl("Colorbox", "", 16777215, 0, 0, True)
-        size2 = GUI_Server.AddControl("Scroller", "Mortar size", 8, 1, 50, True)
+        mortarColorBox = GUI_Server.AddControl("Colorbox", "", 16777215, 0, 0, True)
+        mortarSizeScroller = GUI_Server.AddControl("Scroller", "Mortar size", 8, 1, 50, True)
 
         GUI_Server.OpenPanel()
 
-        Dim dsize As String = ""
+        Dim controlText As String = ""
         'set the default values of the controls!
 
-        GUI_Server.GetSettings(gr1, off2, dsize)
-        GUI_Server.GetSettings(size, off, dsize)
-        GUI_Server.GetSettings(gr2, opt2, dsize)
-        GUI_Server.GetSettings(size2, opt3, dsize)
+        GUI_Server.GetSettings(brickColorBox, brickColor, controlText)
+        GUI_Server.GetSettings(brickSizeScroller, brickSize, controlText)
+        GUI_Server.GetSettings(mortarColorBox, mortarColor, controlText)
+        GUI_Server.GetSettings(mortarSizeScroller, mortarSize, controlText)
         'execute everything once
 
-        BrickTexture(off, opt3, off2, opt2)
+        BrickTexture(brickSize, mortarSize, brickColor, mortarColor)
 
         Dim actentry As Integer
         Do
-            act = GUI_Server.WaitOnEvent(actentry, dsize)
-            GUI_Server.GetSettings(gr1, off2, dsize)
-            GUI_Server.GetSettings(size, off, dsize)
-            GUI_Server.GetSettings(gr2, opt2, dsize)
-            GUI_Server.GetSettings(size2, opt3, dsize)
+            act = GUI_Server.WaitOnEvent(actentry, controlText)
+            GUI_Server.GetSettings(brickColorBox, brickColor, controlText)
+            GUI_Server.GetSettings(brickSizeScroller, brickSize, controlText)
+            GUI_Server.GetSettings(mortarColorBox, mortarColor, controlText)
+            GUI_Server.GetSettings(mortarSizeScroller, mortarSize, controlText)
             If act >= 0 Then
-                BrickTexture(off, opt3, off2, opt2)
+                BrickTexture(brickSize, mortarSize, brickColor, mortarColor)
             End If
         Loop Until act < 0
         ' -2 means cancel. Any other negative result keeps the drawn texture.
