@@ -181,12 +181,12 @@ done:
     Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
 
         Dim total_w, total_h As Integer
-        Dim ry, rg, rb As Single
+        Dim rr, rg, rb As Single
 
 
         total_w = sender.Width
         total_h = sender.Height
-        ry = sender.BackColor.R
+        rr = sender.BackColor.R
         rg = sender.BackColor.G
         rb = sender.BackColor.B
         Dim y As Integer
@@ -197,7 +197,7 @@ done:
             ' The track darkens towards the top, from 0 at y = 0 to full BackColor at the bottom.
             ' For the Gray back colour (128), y = 10 of 20 gives 128 × sin 45° ≈ 90.
             f = System.Math.Abs(System.Math.Sin(y / total_h * 90 * (Math.PI / 180)))
-            Using linePen As New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f))
+            Using linePen As New Pen(Color.FromArgb(255, rr * f, rg * f, rb * f))
                 e.Graphics.DrawLine(linePen, 0, y, total_w, y)
             End Using
 
@@ -211,14 +211,14 @@ done:
         ' The knob is centred on Value. With Value 1 and BarSize 20, it spans x = -9 to 11.
         r1 = rinfo.Value - rinfo.BarSize / 2
         r2 = rinfo.Value + rinfo.BarSize / 2
-        ry = 255
+        rr = 255
         rg = 255
         rb = 255
         For y = 0 To total_h
 
             ' The knob uses cos, so it shades the opposite way to the track: white at the top.
             f = System.Math.Abs(System.Math.Cos(y / total_h * 90 * (Math.PI / 180)))
-            Using linePen As New Pen(Color.FromArgb(255, ry * f, rg * f, rb * f))
+            Using linePen As New Pen(Color.FromArgb(255, rr * f, rg * f, rb * f))
                 e.Graphics.DrawLine(linePen, r1, y, r2, y)
             End Using
 
