@@ -1,6 +1,5 @@
 using System;
 using System.Drawing;
-using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
@@ -30,9 +29,8 @@ namespace WindowsApplication1
         {
             My.MyProject.Forms.ColorPickerDialog.Color = Button3.BackColor;
 
-            int res = (int)My.MyProject.Forms.ColorPickerDialog.ShowDialog(this);
-            // 1 is DialogResult.OK; a cancelled picker keeps the old tint and does not re-render.
-            if (res == 1)
+            // A cancelled picker keeps the old tint and does not re-render.
+            if (My.MyProject.Forms.ColorPickerDialog.ShowDialog(this) == DialogResult.OK)
             {
                 Button3.BackColor = My.MyProject.Forms.ColorPickerDialog.Color;
                 RenderWoodGrain(true);
@@ -62,7 +60,7 @@ namespace WindowsApplication1
 
         public void RenderWoodGrain(bool preview)
         {
-            float x, y, v, d;
+            float x, v;
             byte[,] rb;
             byte[,] gb;
             byte[,] bb;
@@ -75,16 +73,16 @@ namespace WindowsApplication1
             float Scale = Convert.ToSingle(decimal.Divide(NumericUpDown1.Value, 100));
 
             float[] Pt;
-            int i, h = default, ww;
-            Bitmap preview_map = default;
+            int i, h, ww;
+            Bitmap preview_map;
             float vert;
-            // r, d and y hold the tint channels as fractions 0..1. Multiplying a table value of at
+            // r, g and b hold the tint channels as fractions 0..1. Multiplying a table value of at
             // most 255 by them therefore keeps every channel within a byte.
             float r = (float)(Button3.BackColor.R / 255.0d);
-            d = (float)(Button3.BackColor.G / 255.0d);
-            y = (float)(Button3.BackColor.B / 255.0d);
+            float g = (float)(Button3.BackColor.G / 255.0d);
+            float b = (float)(Button3.BackColor.B / 255.0d);
 
-            int Rand;
+            int sum;
             byte[] table, table2;
             float w, wx;
             float X0, X;
@@ -214,13 +212,13 @@ namespace WindowsApplication1
 
                         if (preview == true)
                         {
-                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * d), (int)Math.Round(vert * y)));
+                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * g), (int)Math.Round(vert * b)));
                         }
                         else
                         {
                             rb[Col, Row] = (byte)Math.Round(vert * r); // Red  Wood color
-                            gb[Col, Row] = (byte)Math.Round(vert * d); //green 
-                            bb[Col, Row] = (byte)Math.Round(vert * y); // Blue 
+                            gb[Col, Row] = (byte)Math.Round(vert * g); //green 
+                            bb[Col, Row] = (byte)Math.Round(vert * b); // Blue 
                         }
                     }
                 }
@@ -228,7 +226,7 @@ namespace WindowsApplication1
 
             if (ComboBox2.SelectedIndex == 1)
             {
-                //Antigue
+                //Antique
                 w = (float)(0.03d / Scale);
                 wx = (float)(0.03d / Scale);
 
@@ -249,13 +247,13 @@ namespace WindowsApplication1
 
                         if (preview == true)
                         {
-                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * d), (int)Math.Round(vert * y)));
+                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * g), (int)Math.Round(vert * b)));
                         }
                         else
                         {
                             rb[Col, Row] = (byte)Math.Round(vert * r); // Red  Wood color
-                            gb[Col, Row] = (byte)Math.Round(vert * d); //green 
-                            bb[Col, Row] = (byte)Math.Round(vert * y); // Blue 
+                            gb[Col, Row] = (byte)Math.Round(vert * g); //green 
+                            bb[Col, Row] = (byte)Math.Round(vert * b); // Blue 
                         }
                     }
                 }
@@ -271,7 +269,7 @@ namespace WindowsApplication1
                 {
                     for (Col = 0; Col <= ww - 1; Col++)
                     {
-                        Rand = 0;
+                        sum = 0;
                         for (j = 1; j <= 2; j++)
                         {
                             // Each octave samples noise at j and at 2*j times the base frequency.
@@ -295,21 +293,21 @@ namespace WindowsApplication1
                             X0 = (float)Math.Floor(vert);
                             X = vert - X0;
                             vert = table[(int)Math.Round(X0 + 1.0f)] * X + table[(int)Math.Round(X0)] * (1 - X);
-                            Rand = (int)Math.Round(Rand + vert);
+                            sum = (int)Math.Round(sum + vert);
                         }
                         // Averages the two octave passes (j = 1 and 2), bringing the sum back to
                         // the 0..255 range.
-                        Rand = (int)Math.Round((Rand) * 0.5d);
-                        vert = Rand;
+                        sum = (int)Math.Round((sum) * 0.5d);
+                        vert = sum;
                         if (preview == true)
                         {
-                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * d), (int)Math.Round(vert * y)));
+                            preview_map.SetPixel(Col, Row, Color.FromArgb((int)Math.Round(vert * r), (int)Math.Round(vert * g), (int)Math.Round(vert * b)));
                         }
                         else
                         {
                             rb[Col, Row] = (byte)Math.Round(vert * r); // Red  Wood color
-                            gb[Col, Row] = (byte)Math.Round(vert * d); //green 
-                            bb[Col, Row] = (byte)Math.Round(vert * y); // Blue 
+                            gb[Col, Row] = (byte)Math.Round(vert * g); //green 
+                            bb[Col, Row] = (byte)Math.Round(vert * b); // Blue 
                         }
                     }
                 }
@@ -324,20 +322,10 @@ namespace WindowsApplication1
             else
             {
                 preview_map.Dispose();
-                // The three channel buffers are passed by reference with copy-back, so the host
-                // may replace them. dog_Refresh is called only after all three are set.
-                object[] redArgs = new object[] { rb };
-                bool[] redCopyBack = new[] { true };
-                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetRbuffer", redArgs, null, null, redCopyBack, true);
-                if (redCopyBack[0]) rb = (byte[,])Conversions.ChangeType(RuntimeHelpers.GetObjectValue(redArgs[0]), typeof(byte[,]));
-                object[] greenArgs = new object[] { gb };
-                bool[] greenCopyBack = new[] { true };
-                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetGbuffer", greenArgs, null, null, greenCopyBack, true);
-                if (greenCopyBack[0]) gb = (byte[,])Conversions.ChangeType(RuntimeHelpers.GetObjectValue(greenArgs[0]), typeof(byte[,]));
-                object[] blueArgs = new object[] { bb };
-                bool[] blueCopyBack = new[] { true };
-                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetBBuffer", blueArgs, null, null, blueCopyBack, true);
-                if (blueCopyBack[0]) bb = (byte[,])Conversions.ChangeType(RuntimeHelpers.GetObjectValue(blueArgs[0]), typeof(byte[,]));
+                // dog_Refresh is called only after all three channel buffers are set.
+                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetRbuffer", new object[] { rb }, null, null, null, true);
+                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetGbuffer", new object[] { gb }, null, null, null, true);
+                NewLateBinding.LateCall(Dogwaffle, null, "dog_SetBBuffer", new object[] { bb }, null, null, null, true);
                 NewLateBinding.LateCall(Dogwaffle, null, "dog_Refresh", new object[0], null, null, null, true);
             }
 
