@@ -14,10 +14,10 @@ Public Class Form1
         'This lets you undo the Premultiply.
         Dogwaffle.Dog_saveundo()
 
-        Dim x As String = Dogwaffle.dog_WallpaperFilename()
+        Dim filename As String = Dogwaffle.dog_WallpaperFilename()
         ' If the wallpaper cannot be loaded, the form simply keeps no background image.
         On Error GoTo NoImage
-        Me.BackgroundImage = Image.FromFile(x)
+        Me.BackgroundImage = Image.FromFile(filename)
 NoImage:
         On Error GoTo 0
 
@@ -30,11 +30,11 @@ NoImage:
         'The target object pictureBox2 has its image property
         'loaded with a generated image.
 
-        Dim h As Integer = PictureBox2.Width
-        Dim w As Integer = PictureBox2.Height
+        Dim w As Integer = PictureBox2.Width
+        Dim h As Integer = PictureBox2.Height
 
         Dim gr_dest As Graphics
-        Dim bm_dest As New Bitmap(h, w)
+        Dim bm_dest As New Bitmap(w, h)
 
         gr_dest = Graphics.FromImage(bm_dest)
 
@@ -49,7 +49,7 @@ NoImage:
         smallPoint, largePoint, Color.MediumBlue, Color.MidnightBlue)
 
         'This paints the logo background with a blend
-        gr_dest.FillRectangle(myLinearGradientBrush, 0, 0, h, w)
+        gr_dest.FillRectangle(myLinearGradientBrush, 0, 0, w, h)
         ' This must be set before DrawString for the text to be anti-aliased.
         gr_dest.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
         'This paints the splash as a string
@@ -76,9 +76,9 @@ NoImage:
         b_g = Dogwaffle.Dog_GetBBuffer()
         a_g = Dogwaffle.Dog_GetABuffer()
 
-        Dim fywwf As Single
-        Dim reverse_color As Single
-        Dim foo As Integer
+        Dim r As Single
+        Dim g As Single
+        Dim packedColor As Integer
 
         Dim r_green_screen As Single
         Dim r_red_screen As Single
@@ -93,108 +93,107 @@ NoImage:
                 r_green_screen = 255
                 r_blue_screen = 255
             Case 2 'primary color
-                foo = Dogwaffle.Dog_getPrimaryColor()
+                packedColor = Dogwaffle.Dog_getPrimaryColor()
                 ' The colour is packed with red in the low byte, green in the next and blue in the
                 ' third. For example, &HFF8040 gives red 64, green 128 and blue 255.
-                r_red_screen = foo And 255L
-                r_green_screen = (foo And 65280L) \ 256L
-                r_blue_screen = (foo And 16711680L) \ 65536L
+                r_red_screen = packedColor And 255L
+                r_green_screen = (packedColor And 65280L) \ 256L
+                r_blue_screen = (packedColor And 16711680L) \ 65536L
             Case 3 'secondary
-                foo = Dogwaffle.Dog_getSecondaryColor()
-                r_red_screen = foo And 255L
-                r_green_screen = (foo And 65280L) \ 256L
-                r_blue_screen = (foo And 16711680L) \ 65536L
+                packedColor = Dogwaffle.Dog_getSecondaryColor()
+                r_red_screen = packedColor And 255L
+                r_green_screen = (packedColor And 65280L) \ 256L
+                r_blue_screen = (packedColor And 16711680L) \ 65536L
         End Select
 
-        Dim h As Integer
-        Dim w As Integer
+        Dim y As Integer
+        Dim x As Integer
         Dim count As Integer
         ' Black uses plain division, which is the general formula with a background of 0.
         If ComboBox1.SelectedIndex = 0 Then
-            For h = 0 To th - 1
-                For w = 0 To tw - 1
-                    ' The buffers are indexed (x, y), so w is the column and h the row.
-                    reverse_color = r_g(w, h)
-                    fywwf = g_g(w, h)
-                    b = b_g(w, h)
-                    a = a_g(w, h)
+            For y = 0 To th - 1
+                For x = 0 To tw - 1
+                    r = r_g(x, y)
+                    g = g_g(x, y)
+                    b = b_g(x, y)
+                    a = a_g(x, y)
                     a = a / 255
                     If (a > 0) Then
                         ' Undo premultiplication by dividing each channel by alpha. For example,
                         ' red 64 at alpha 128 (a about 0.502) becomes about 127.5. Pixels with
                         ' alpha 0 keep their colour.
-                        reverse_color = reverse_color / a
-                        fywwf = fywwf / a
+                        r = r / a
+                        g = g / a
                         b = b / a
                     End If
                     ' Only the upper clamp is needed here, because dividing non-negative values by
                     ' a positive alpha cannot go below 0.
-                    If (reverse_color > 255) Then
-                        reverse_color = 255
+                    If (r > 255) Then
+                        r = 255
                     End If
-                    If (fywwf > 255) Then
-                        fywwf = 255
+                    If (g > 255) Then
+                        g = 255
                     End If
                     If (b > 255) Then
                         b = 255
                     End If
 
-                    r_g(w, h) = reverse_color
-                    g_g(w, h) = fywwf
-                    b_g(w, h) = b
-                Next w
+                    r_g(x, y) = r
+                    g_g(x, y) = g
+                    b_g(x, y) = b
+                Next x
                 count = count + 1
-                ' Progress is reported every tenth row. h * (100 / th) is a percentage, so with th
-                ' = 500 and h = 250 it reports 50.
+                ' Progress is reported every tenth row. y * (100 / th) is a percentage, so with th
+                ' = 500 and y = 250 it reports 50.
                 If (count >= 10) Then
                     count = 0
-                    Dogwaffle.Dog_SetProgress(h * (100 / th))
+                    Dogwaffle.Dog_SetProgress(y * (100 / th))
                 End If
             Next
         End If
         'Subtract the background color out of the composited image.
 
         If ComboBox1.SelectedIndex >= 1 Then
-            For h = 0 To th - 1
-                For w = 0 To tw - 1
-                    reverse_color = r_g(w, h)
-                    fywwf = g_g(w, h)
-                    b = b_g(w, h)
-                    a = a_g(w, h)
+            For y = 0 To th - 1
+                For x = 0 To tw - 1
+                    r = r_g(x, y)
+                    g = g_g(x, y)
+                    b = b_g(x, y)
+                    a = a_g(x, y)
                     a = a / 255
                     If (a > 0) Then
                         ' Un-blend from the chosen background: colour = (observed - background *
                         ' (1 - a)) / a. For example, red 200 at alpha 128 on white gives (200 -
                         ' 127) / 0.502, about 145.
-                        reverse_color = (reverse_color - r_red_screen * (1 - a)) / a
-                        fywwf = (fywwf - r_green_screen * (1 - a)) / a
+                        r = (r - r_red_screen * (1 - a)) / a
+                        g = (g - r_green_screen * (1 - a)) / a
                         b = (b - r_blue_screen * (1 - a)) / a
                     End If
                     ' The subtraction can go below 0 as well as above 255, so both ends are
                     ' clamped. This keeps the conversion to Byte in range.
-                    If (reverse_color > 255) Then
-                        reverse_color = 255
-                    ElseIf (reverse_color < 0) Then
-                        reverse_color = 0
+                    If (r > 255) Then
+                        r = 255
+                    ElseIf (r < 0) Then
+                        r = 0
                     End If
-                    If (fywwf > 255) Then
-                        fywwf = 255
-                    ElseIf (fywwf < 0) Then
-                        fywwf = 0
+                    If (g > 255) Then
+                        g = 255
+                    ElseIf (g < 0) Then
+                        g = 0
                     End If
                     If (b > 255) Then
                         b = 255
                     ElseIf (b < 0) Then
                         b = 0
                     End If
-                    r_g(w, h) = reverse_color
-                    g_g(w, h) = fywwf
-                    b_g(w, h) = b
-                Next w
+                    r_g(x, y) = r
+                    g_g(x, y) = g
+                    b_g(x, y) = b
+                Next x
                 count = count + 1
                 If (count >= 10) Then
                     count = 0
-                    Dogwaffle.Dog_SetProgress(h * (100 / th))
+                    Dogwaffle.Dog_SetProgress(y * (100 / th))
                 End If
             Next
         End If
@@ -221,7 +220,7 @@ NoImage:
         Dim r_green_screen As Integer
         Dim r_red_screen As Integer
         Dim r_blue_screen As Integer
-        Dim foo As Integer
+        Dim packedColor As Integer
         Select Case ComboBox1.SelectedIndex
             Case 0 'black
                 r_red_screen = 0
@@ -232,15 +231,15 @@ NoImage:
                 r_green_screen = 255
                 r_blue_screen = 255
             Case 2 'primary color
-                foo = Dogwaffle.Dog_getPrimaryColor()
-                r_red_screen = foo And 255L
-                r_green_screen = (foo And 65280L) \ 256L
-                r_blue_screen = (foo And 16711680L) \ 65536L
+                packedColor = Dogwaffle.Dog_getPrimaryColor()
+                r_red_screen = packedColor And 255L
+                r_green_screen = (packedColor And 65280L) \ 256L
+                r_blue_screen = (packedColor And 16711680L) \ 65536L
             Case 3 'secondary
-                foo = Dogwaffle.Dog_getSecondaryColor()
-                r_red_screen = foo And 255L
-                r_green_screen = (foo And 65280L) \ 256L
-                r_blue_screen = (foo And 16711680L) \ 65536L
+                packedColor = Dogwaffle.Dog_getSecondaryColor()
+                r_red_screen = packedColor And 255L
+                r_green_screen = (packedColor And 65280L) \ 256L
+                r_blue_screen = (packedColor And 16711680L) \ 65536L
         End Select
         Button4.BackColor = Color.FromArgb(r_red_screen, r_green_screen, r_blue_screen)
     End Sub
