@@ -423,43 +423,39 @@ namespace WindowsApplication1
         // Starts recording command
         private void StartRecording()
         {
-            bool mbTemp;
-            long mlSamplingRate = 0L;
-            int i;
+            int mlSamplingRate = 0;
             string mscommand, msreturn;
             // The alias "capture" names the open device in every later command, so the seek,
             // record, stop, save and close strings must all use the same alias.
             mscommand = "open new type waveaudio alias capture ";
             msreturn = "";
-            i = mciSendString(ref mscommand, ref msreturn, 0, 0);
+            mciSendString(ref mscommand, ref msreturn, 0, 0);
             // Exactly one radio button is checked at a time inside the group, so only one of these
             // assignments takes effect; RadioButton2 (22050) is checked by default.
             if (RadioButton1.Checked)
-                mlSamplingRate = 11025L;
+                mlSamplingRate = 11025;
             if (RadioButton2.Checked)
-                mlSamplingRate = 22050L;
+                mlSamplingRate = 22050;
             if (RadioButton3.Checked)
-                mlSamplingRate = 44100L;
+                mlSamplingRate = 44100;
             // The format has to be set after the device is opened and before recording starts; the
             // returned success flag is not checked here.
-            mbTemp = SetAudioData("capture", 16, 1, (int)mlSamplingRate);
-            // The names are swapped here: msreturn carries the command text and mscommand the
-            // empty return buffer, matching the parameter order of mciSendString.
-            msreturn = "seek capture to start ";
-            mscommand = "";
-            i = mciSendString(ref msreturn, ref mscommand, 0, 0);
-            msreturn = "record capture";
-            mscommand = "";
-            i = mciSendString(ref msreturn, ref mscommand, 0, 0);
+            SetAudioData("capture", 16, 1, mlSamplingRate);
+            mscommand = "seek capture to start ";
+            msreturn = "";
+            mciSendString(ref mscommand, ref msreturn, 0, 0);
+            mscommand = "record capture";
+            msreturn = "";
+            mciSendString(ref mscommand, ref msreturn, 0, 0);
         }
 
         // Stop recording command and display a dialog box to ask for a file name
         private void StopRecording()
         {
-            string msTitle, msFilename;
+            string msSaveCommand, msFilename;
             string mscommand = "stop capture";
-            string msreturn = Conversions.ToString(0);
-            int i = mciSendString(ref mscommand, ref msreturn, 0, 0);
+            string msreturn = "0";
+            mciSendString(ref mscommand, ref msreturn, 0, 0);
             // A cancelled dialog gives an empty name, which skips the save.
             msFilename = SaveFileDialog1.ShowDialog() == DialogResult.OK ? SaveFileDialog1.FileName : "";
             if ((msFilename ?? "") != "")
@@ -468,16 +464,16 @@ namespace WindowsApplication1
                 Button3.Enabled = true;
                 // The path is quoted so MCI reads a file name containing spaces as one argument.
                 msFilename = "\"" + msFilename + "\"";
-                msTitle = "save capture " + msFilename;
-                msreturn = Conversions.ToString(0);
-                i = mciSendString(ref msTitle, ref msreturn, 0, 0);
+                msSaveCommand = "save capture " + msFilename;
+                msreturn = "0";
+                mciSendString(ref msSaveCommand, ref msreturn, 0, 0);
             }
 
             // The device is closed whether or not a file was saved, so an unsaved recording is
             // discarded and the next Record opens a fresh device.
             mscommand = "close capture";
-            msreturn = Conversions.ToString(0);
-            i = mciSendString(ref mscommand, ref msreturn, 0, 0);
+            msreturn = "0";
+            mciSendString(ref mscommand, ref msreturn, 0, 0);
         }
 
         // Start recording
