@@ -31,7 +31,7 @@ namespace Browser {
 
 
 
-        private void Form1_Resize(object sender, EventArgs e)
+        private void VisualBrowser_Resize(object sender, EventArgs e)
         {
         }
 
@@ -62,7 +62,7 @@ namespace Browser {
 
         private void ShowGroupsToolStripMenuItem_Click(object sender, EventArgs e)
         {
-            if ((ShowGroupsToolStripMenuItem.Checked)) {
+            if (ShowGroupsToolStripMenuItem.Checked) {
                 ListView1.ShowGroups = true;
                 PopulateFolder();
             }
@@ -116,12 +116,12 @@ namespace Browser {
                 // Each step resizes the row once, giving a simple grow animation from 27, the
                 // header height, to the stored full height. All steps run in one call, so no frame
                 // is painted between them.
-                for (int i = 27, loopTo = Panel2Height; i <= loopTo; i++) {
+                for (int i = 27; i <= Panel2Height; i++) {
                     TableLayoutPanel1.RowStyles[1].Height = i;
                 }
             }
             else {
-                for (int i = Panel2Height; i >= 27; i += -1) {
+                for (int i = Panel2Height; i >= 27; i--) {
                     TableLayoutPanel1.RowStyles[1].Height = i;
                 }
                 Button2.Text = "+";
@@ -135,12 +135,12 @@ namespace Browser {
             // "-`", is treated as open.
             if (Operators.CompareString(Button1.Text, "+", false) == 0) {
                 Button1.Text = "-";
-                for (int i = 27, loopTo = Panel1Height; i <= loopTo; i++) {
+                for (int i = 27; i <= Panel1Height; i++) {
                     TableLayoutPanel1.RowStyles[0].Height = i;
                 }
             }
             else {
-                for (int i = Panel1Height; i >= 27; i += -1) {
+                for (int i = Panel1Height; i >= 27; i--) {
                     TableLayoutPanel1.RowStyles[0].Height = i;
                 }
                 Button1.Text = "+";
@@ -152,12 +152,12 @@ namespace Browser {
         {
             if (Operators.CompareString(Button3.Text, "+", false) == 0) {
                 Button3.Text = "-";
-                for (int i = 27, loopTo = Panel3height; i <= loopTo; i++) {
+                for (int i = 27; i <= Panel3height; i++) {
                     TableLayoutPanel1.RowStyles[2].Height = i;
                 }
             }
             else {
-                for (int i = Panel3height; i >= 27; i += -1) {
+                for (int i = Panel3height; i >= 27; i--) {
                     TableLayoutPanel1.RowStyles[2].Height = i;
                 }
                 Button3.Text = "+";
@@ -170,11 +170,9 @@ namespace Browser {
             // if single item, just allow rename on that item.
             // if no selection, do nothing.
             if (ListView1.SelectedItems.Count > 1) {
-                int result;
                 // batch
                 // get batch rename dialog
-                result = (int)Browser.My.MyProject.Forms.BatchRename.ShowDialog(this);
-                if ((result == 1)) {
+                if (Browser.My.MyProject.Forms.BatchRename.ShowDialog(this) == DialogResult.OK) {
                     PopulateFolder();
                 }
             }
@@ -186,14 +184,12 @@ namespace Browser {
 
         private void LinkLabel2_LinkClicked(object sender, LinkLabelLinkClickedEventArgs e)
         {
-            int showDialogResult;
             if (ListView1.SelectedItems.Count == 0) {
                 return;
             }
             // The Convert dialog is opened with the first selected item scrolled into view.
             ListView1.SelectedItems[0].EnsureVisible();
-            showDialogResult = (int)Browser.My.MyProject.Forms.Convert.ShowDialog(this);
-            if ((showDialogResult == 1)) {
+            if (Browser.My.MyProject.Forms.Convert.ShowDialog(this) == DialogResult.OK) {
                 PopulateFolder();
             }
         }
@@ -209,9 +205,7 @@ namespace Browser {
         /// </summary>
         private void MultiDelete()
         {
-            int showDialogResult;
-            showDialogResult = (int)Browser.My.MyProject.Forms.Delete.ShowDialog(this);
-            if ((showDialogResult == 1)) {
+            if (Browser.My.MyProject.Forms.Delete.ShowDialog(this) == DialogResult.OK) {
                 PopulateFolder();
             }
         }
@@ -305,7 +299,7 @@ namespace Browser {
 
         private void ShowGroupsToolStripMenuItem1_Click(object sender, EventArgs e)
         {
-            if ((ShowGroupsToolStripMenuItem1.Checked)) {
+            if (ShowGroupsToolStripMenuItem1.Checked) {
                 ListView1.ShowGroups = true;
                 PopulateFolder();
             }

@@ -7,13 +7,13 @@ namespace Browser {
     [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class VisualBrowser : Form {
         /// <summary>
-        /// Handlers are attached before InitializeComponent, so Form1_Load always runs after every
+        /// Handlers are attached before InitializeComponent, so VisualBrowser_Load always runs after every
         /// control exists and the WithEvents-style properties have wired their events.
         /// </summary>
         public VisualBrowser()
         {
-            Load += new EventHandler(Form1_Load);
-            Resize += new EventHandler(Form1_Resize);
+            Load += new EventHandler(VisualBrowser_Load);
+            Resize += new EventHandler(VisualBrowser_Resize);
             // Thumbnails are reused from the on-disk cache unless this is set;
             // ReloadThumbnailsToolStripMenuItem_Click sets it only for the length of one
             // repopulate.
@@ -1551,7 +1551,7 @@ namespace Browser {
         }
 
         /// <summary>
-        /// Late-bound host object created in Form1_Load; the temp-folder lookup, image loading and
+        /// Late-bound host object created in VisualBrowser_Load; the temp-folder lookup, image loading and
         /// favourites file path all call through it.
         /// </summary>
         public object dogwaffle;

@@ -19,7 +19,7 @@ namespace Browser {
             int i;
 
             if (ToolStripDropDownButton2.DropDownItems.Count > 2) {
-                for (i = ToolStripDropDownButton2.DropDownItems.Count - 1; i >= 2; i += -1) {
+                for (i = ToolStripDropDownButton2.DropDownItems.Count - 1; i >= 2; i--) {
                     ToolStripDropDownButton2.DropDownItems.Remove(ToolStripDropDownButton2.DropDownItems[i]);
                 }
             }
@@ -58,14 +58,13 @@ namespace Browser {
             int FileNo;
             string filename;
             int i;
-            int loopTo;
             filename = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "dog_GetTempDir", new object[] { }, null, null, null));
             FileNo = FileSystem.FreeFile();
             // The saved count excludes the two fixed items; UBound of the array is written so it
             // matches what populateFavorites reads back.
             numentries = ToolStripDropDownButton2.DropDownItems.Count - 2;
-            myStrings = new string[numentries - 1 + 1];
-            for (i = 0, loopTo = numentries - 1; i <= loopTo; i++) {
+            myStrings = new string[numentries];
+            for (i = 0; i <= numentries - 1; i++) {
                 myStrings[i] = ToolStripDropDownButton2.DropDownItems[i + 2].Text;
             }
             try {

@@ -13,7 +13,7 @@ namespace Browser {
         /// The thumbnail cache folder must exist before PopulateFolder writes to it; if it can't be
         /// created, thumbnails still show but SaveThumb silently skips saving.
         /// </summary>
-        private void Form1_Load(object sender, EventArgs e)
+        private void VisualBrowser_Load(object sender, EventArgs e)
         {
             // Every later LateGet and LateCall on dogwaffle depends on this object; if it can't be
             // created the load fails before the list is filled.
@@ -59,9 +59,8 @@ namespace Browser {
         {
             Bitmap ReturnBitmap = null;
 
-            if ((Strings.LCase(Filename).EndsWith(".tga"))) {
-                Bitmap tempbitmap = Targa.LoadTarga(Filename);
-                return tempbitmap;
+            if (Strings.LCase(Filename).EndsWith(".tga")) {
+                return Targa.LoadTarga(Filename);
             }
 
 
@@ -71,8 +70,7 @@ namespace Browser {
                 ReturnBitmap = (Bitmap)System.Drawing.Image.FromFile(Filename);
             }
             catch (Exception ex) {
-                Bitmap tempbitmap = new Bitmap(CantLoadImage.Image);
-                ReturnBitmap = tempbitmap;
+                ReturnBitmap = new Bitmap(CantLoadImage.Image);
             }
 
             return ReturnBitmap;
@@ -176,8 +174,7 @@ namespace Browser {
                             LoadImage = LoadFromFile(FileName);
                         }
                         catch (Exception ex) {
-                            Bitmap tempbitmap = new Bitmap(CantLoadImage.Image);
-                            LoadImage = tempbitmap;
+                            LoadImage = new Bitmap(CantLoadImage.Image);
                         }
 
 
@@ -272,8 +269,8 @@ namespace Browser {
         /// </summary>
         private bool ThumbExists(string filename)
         {
-            string FileName;
-            if ((RefreshTheThumbs)) {
+            string ThumbsPath;
+            if (RefreshTheThumbs) {
                 return false;
             }
 
@@ -281,8 +278,8 @@ namespace Browser {
             // Cache file name is the temp dir plus "\VThumbs\" plus CurDir and file name flattened
             // with "_". Example: C:\Pics\a.jpg gives "C__Pics_a.jpg". LoadThumb, SaveThumb and
             // DeleteThumb must build the same key.
-            FileName = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
-            FileName += "\\VThumbs\\";
+            ThumbsPath = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
+            ThumbsPath += "\\VThumbs\\";
             string mykey = FileSystem.CurDir() + "\\";
             // DOS filenames can't contain a backslash or a ":".  But a fullpath does.  So, replace with _
             mykey = mykey.Replace(":", "_");
@@ -290,7 +287,7 @@ namespace Browser {
             filename = filename.Replace(":", "_");
             filename = filename.Replace("\\", "_");
 
-            filename = FileName + mykey + filename;
+            filename = ThumbsPath + mykey + filename;
             if (My.MyProject.Computer.FileSystem.FileExists(filename)) {
 
                 return true;
@@ -306,17 +303,17 @@ namespace Browser {
         /// </summary>
         public Image LoadThumb(string filename)
         {
-            string FileName;
+            string ThumbsPath;
 
-            FileName = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
-            FileName += "\\VThumbs\\";
+            ThumbsPath = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
+            ThumbsPath += "\\VThumbs\\";
             string mykey = FileSystem.CurDir() + "\\";
-            mykey = (mykey.Replace(":", "_"));
+            mykey = mykey.Replace(":", "_");
             mykey = mykey.Replace("\\", "_");
             filename = filename.Replace(":", "_");
             filename = filename.Replace("\\", "_");
 
-            filename = FileName + mykey + filename;
+            filename = ThumbsPath + mykey + filename;
             return Image.FromFile(filename);
         }
         /// <summary>
@@ -327,11 +324,11 @@ namespace Browser {
         {
             Graphics iGraph;
             Bitmap iBitmap;
-            string FileName;
-            FileName = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
-            FileName += "\\VThumbs\\";
+            string ThumbsPath;
+            ThumbsPath = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
+            ThumbsPath += "\\VThumbs\\";
             string mykey = FileSystem.CurDir() + "\\";
-            mykey = (mykey.Replace(":", "_"));
+            mykey = mykey.Replace(":", "_");
             mykey = mykey.Replace("\\", "_");
             filename = filename.Replace(":", "_");
             filename = filename.Replace("\\", "_");
@@ -340,7 +337,7 @@ namespace Browser {
             iGraph = Graphics.FromImage(iBitmap);
             iGraph.DrawImage(MyImage, 0, 0);
             iGraph.Dispose();
-            filename = FileName + mykey + filename;
+            filename = ThumbsPath + mykey + filename;
             try {
                 iBitmap.Save(filename, System.Drawing.Imaging.ImageFormat.Bmp);
             }
@@ -354,16 +351,16 @@ namespace Browser {
         /// </summary>
         public void DeleteThumb(string filename)
         {
-            string FileName;
-            FileName = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
-            FileName += "\\VThumbs\\";
+            string ThumbsPath;
+            ThumbsPath = Conversions.ToString(NewLateBinding.LateGet(dogwaffle, null, "Dog_GetTempDir", new object[] { }, null, null, null));
+            ThumbsPath += "\\VThumbs\\";
             string mykey = FileSystem.CurDir() + "\\";
             mykey = mykey.Replace(":", "_");
             mykey = mykey.Replace("\\", "_");
             filename = filename.Replace(":", "_");
             filename = filename.Replace("\\", "_");
 
-            filename = FileName + mykey + filename;
+            filename = ThumbsPath + mykey + filename;
             try {
                 FileSystem.Kill(filename);
             }
@@ -484,24 +481,21 @@ namespace Browser {
             }
             // Only FileDrop data is read; plain text passes this check but leaves the single empty
             // entry, which fails in GetAttr and is skipped.
-            if ((!(e.Data.GetDataPresent(DataFormats.FileDrop) | e.Data.GetDataPresent(DataFormats.StringFormat)))) {
+            if (!(e.Data.GetDataPresent(DataFormats.FileDrop) | e.Data.GetDataPresent(DataFormats.StringFormat))) {
                 return;
             }
 
             FileAttribute newFileData;
             string[] tempstrings = new string[1];
             tempstrings[0] = "";
-            var _with1 = e.Data;
-            if (_with1.GetDataPresent(DataFormats.FileDrop)) {
-                tempstrings = (string[])(_with1.GetData(DataFormats.FileDrop));
+            if (e.Data.GetDataPresent(DataFormats.FileDrop)) {
+                tempstrings = (string[])e.Data.GetData(DataFormats.FileDrop);
             }
-
-            var _with2 = e;
 
             // Effect holds the value last set in DragOver: Copy when Ctrl or the right button is
             // down, Move otherwise.
-            if (_with2.Effect == DragDropEffects.Copy) {
-                for (int Incr = 0, loopTo = Information.UBound(tempstrings, 1); Incr <= loopTo; Incr++) // loop through the dragged things
+            if (e.Effect == DragDropEffects.Copy) {
+                for (int Incr = 0; Incr <= Information.UBound(tempstrings, 1); Incr++) // loop through the dragged things
                 {
                     try {
                         newFileData = FileSystem.GetAttr(tempstrings[Incr]);
@@ -541,8 +535,8 @@ namespace Browser {
 
             }
 
-            if (_with2.Effect == DragDropEffects.Move) {
-                for (int Incr = 0, loopTo1 = Information.UBound(tempstrings, 1); Incr <= loopTo1; Incr++) // loop through the dragged things
+            if (e.Effect == DragDropEffects.Move) {
+                for (int Incr = 0; Incr <= Information.UBound(tempstrings, 1); Incr++) // loop through the dragged things
                 {
                     try {
                         newFileData = FileSystem.GetAttr(tempstrings[Incr]);
@@ -608,9 +602,8 @@ namespace Browser {
 
             Point PointOnView = new Point(e.X, e.Y);
 
-            var _with3 = ListView1;
             // Translate drop screen coordinate into the client coordinate of ListView
-            Point clientPoint = _with3.PointToClient(PointOnView);
+            Point clientPoint = ListView1.PointToClient(PointOnView);
 
             // Get the drop target ListViewItem
             DropListViewItem = ListView1.GetItemAt(clientPoint.X, clientPoint.Y);
@@ -620,12 +613,11 @@ namespace Browser {
 
             if (DropListViewItem != null) {
                 try {
-                    var _with4 = DropListViewItem;
                     // select the item that the source is being dropped on.
-                    if ((FileSystem.GetAttr(_with4.Text) & FileAttribute.Directory) == FileAttribute.Directory) {
-                        DropTarget = _with4.Text;
-                        _with4.Focused = true;
-                        _with4.EnsureVisible();
+                    if ((FileSystem.GetAttr(DropListViewItem.Text) & FileAttribute.Directory) == FileAttribute.Directory) {
+                        DropTarget = DropListViewItem.Text;
+                        DropListViewItem.Focused = true;
+                        DropListViewItem.EnsureVisible();
                     }
                 }
                 catch (Exception ex) {
@@ -636,7 +628,7 @@ namespace Browser {
             // KeyState bit 8 is Ctrl and bit 2 is the right mouse button; either makes the drop a
             // copy. Under X, Mono leaves KeyState 0: Ctrl on a drag from another program comes as a
             // source that allows no move, and on one from this window only in ModifierKeys.
-            if (((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2 || (e.AllowedEffect & DragDropEffects.Move) == 0 || (Control.ModifierKeys & Keys.Control) == Keys.Control)) {
+            if ((e.KeyState & 8) == 8 || (e.KeyState & 2) == 2 || (e.AllowedEffect & DragDropEffects.Move) == 0 || (Control.ModifierKeys & Keys.Control) == Keys.Control) {
                 e.Effect = DragDropEffects.Copy;
             }
         }
@@ -653,19 +645,18 @@ namespace Browser {
 
         private void ListView1_ItemDrag(object sender, ItemDragEventArgs e)
         {
-            var _with5 = ListView1;
             // Full paths are needed because another application receiving the drop does not share
             // this process current directory.
-            string[] FileList = new string[_with5.SelectedItems.Count - 1 + 1];
+            string[] FileList = new string[ListView1.SelectedItems.Count];
 
-            for (int I = 0, loopTo = _with5.SelectedItems.Count - 1; I <= loopTo; I++) {
-                FileList[I] = _with5.SelectedItems[I].Text;
+            for (int I = 0; I <= ListView1.SelectedItems.Count - 1; I++) {
+                FileList[I] = ListView1.SelectedItems[I].Text;
                 FileList[I] = FileSystem.CurDir() + "\\" + FileList[I];
             }
 
             DataObject db = new DataObject(DataFormats.FileDrop, FileList);
             // DoDragDrop blocks until the drop ends, including drops back onto this same list.
-            _with5.DoDragDrop(db, DragDropEffects.Copy | DragDropEffects.Move);
+            ListView1.DoDragDrop(db, DragDropEffects.Copy | DragDropEffects.Move);
         }
 
         private void ListView1_KeyPress(object sender, KeyPressEventArgs e)
@@ -674,12 +665,12 @@ namespace Browser {
 
         private void ListView1_KeyUp(object sender, KeyEventArgs e)
         {
-            if ((e.KeyCode == Keys.Delete)) {
+            if (e.KeyCode == Keys.Delete) {
                 MultiDelete();
             }
 
-            if ((e.KeyCode == Keys.F5)) {
-                if ((BrowseVolumes)) {
+            if (e.KeyCode == Keys.F5) {
+                if (BrowseVolumes) {
                     PopulateVolumes();
                 }
                 else {
@@ -768,8 +759,8 @@ namespace Browser {
         /// </summary>
         private void ListView1_QueryContinueDrag(object sender, QueryContinueDragEventArgs e)
         {
-            if ((e.Action == DragAction.Drop && DragedOffControll && lasteffect == DragDropEffects.Move)) {
-                for (int i = ListView1.SelectedItems.Count - 1; i >= 0; i += -1) {
+            if (e.Action == DragAction.Drop && DragedOffControll && lasteffect == DragDropEffects.Move) {
+                for (int i = ListView1.SelectedItems.Count - 1; i >= 0; i--) {
                     ListView1.Items.Remove(ListView1.SelectedItems[i]);
                 }
             }
