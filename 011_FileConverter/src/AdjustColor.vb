@@ -17,7 +17,7 @@ Public Class AdjustColor
 
         Dim s As Single = HScrollBar9.Value / 100
 
-        Dim saturator(4, 4) As Single
+        Dim product(4, 4) As Single
 
 
         Dim width As Integer = Form1.PictureBox1.Image.Width
@@ -52,7 +52,7 @@ Public Class AdjustColor
         greenLuminance = 0.6094
         blueLuminance = 0.082
 
-        Dim newqm As ColorMatrix = New ColorMatrix( _
+        Dim saturationMatrix As ColorMatrix = New ColorMatrix( _
     New Single()() _
        {New Single() {(olds * redLuminance + s), olds * redLuminance, olds * redLuminance, 0, 0}, _
         New Single() {olds * greenLuminance, olds * greenLuminance + s, olds * greenLuminance, 0, 0}, _
@@ -62,20 +62,20 @@ Public Class AdjustColor
 
 
         Dim value As Single
-        ' saturator = matrix × newqm: levels are applied first, then saturation. The temporary
-        ' array is needed because matrix is read while the product is built.
+        ' product = matrix × saturationMatrix: levels are applied first, then saturation. The
+        ' temporary array is needed because matrix is read while the product is built.
         For x As Integer = 0 To 4
             For y As Integer = 0 To 4
                 value = 0
                 For i As Integer = 0 To 4
-                    value = value + newqm.Item(i, y) * matrix(x, i)
+                    value = value + saturationMatrix.Item(i, y) * matrix(x, i)
                 Next
-                saturator(x, y) = value
+                product(x, y) = value
             Next
         Next
         For y As Integer = 0 To 4
             For x As Integer = 0 To 4
-                matrix(x, y) = saturator(x, y)
+                matrix(x, y) = product(x, y)
             Next
         Next
 
@@ -103,7 +103,7 @@ Public Class AdjustColor
         Dim value As Single
         Dim x As Integer
         Dim y As Integer
-        Dim saturator(4, 4) As Single
+        Dim product(4, 4) As Single
 
         For x = 0 To 4
             For y = 0 To 4
@@ -111,12 +111,12 @@ Public Class AdjustColor
                 For i As Integer = 0 To 4
                     value = value + matrix(i, y) * newmatrix(x, i)
                 Next
-                saturator(x, y) = value
+                product(x, y) = value
             Next
         Next
         For y = 0 To 4
             For x = 0 To 4
-                newmatrix(x, y) = saturator(x, y)
+                newmatrix(x, y) = product(x, y)
             Next
         Next
     End Sub
